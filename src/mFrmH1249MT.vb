@@ -129,14 +129,14 @@ Public Class mFrmH1249MT
         ' 共通処理開始
         If gobjCommDB.pfc共通開始(Nothing) = False Then
             MsgBox("プログラム開始できませんでした。強制終了いたします。")
-            ' Later steps use the connection, so the rest of Load is skipped when start-up or the
-            ' connection fails.
-            Exit Sub
+            ' Later steps use the connection, so the program ends here when start-up or the
+            ' connection fails, without writing the settings file.
+            End
         End If
         ' DB接続
         If gobjCommDB.pfcDBOpen() = False Then
             MsgBox("データベースに接続できませんでした。強制終了いたします。")
-            Exit Sub
+            End
         End If
         '酒税レイアウトCLASS初期化
         gobjTanto.SetCommConnection(gobjCommDB.CommConnection)
