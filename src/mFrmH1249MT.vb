@@ -663,6 +663,8 @@ Public Class mFrmH1249MT
                 End If
             Else
                 CntHP.mcntHP_NAME(9) = "担当者未登録"
+                ' An unknown operator is no operator: Shown keeps asking until one is chosen.
+                glngIni担当者 = 0
                 mblnERR_On = True
                 subHome_Key_Down(0)
             End If

@@ -56,7 +56,7 @@ Namespace FrmMs_Get
                 End Using
             End If
             If mlvList.Items.Count > 0 Then mlvList.Items(0).Selected = True
-            Dim result As DialogResult = MyBase.ShowDialog()
+            Dim result As DialogResult = ShowModal()
             mblnOutFlag = result = DialogResult.OK AndAlso mlvList.SelectedItems.Count > 0
             If mblnOutFlag Then mlngOutCD = CLng(mlvList.SelectedItems(0).Tag)
             Return result

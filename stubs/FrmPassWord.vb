@@ -17,7 +17,7 @@ Namespace FrmPassWord
 
         Public Shadows Function ShowDialog() As DialogResult
             mtxtPassWord.Text = ""
-            Dim result As DialogResult = MyBase.ShowDialog()
+            Dim result As DialogResult = ShowModal()
             mintPassWord = If(result = DialogResult.OK, CInt(Val(mtxtPassWord.Text)), 0)
             Return result
         End Function

@@ -45,7 +45,7 @@ Namespace Frm店舗選択
                     mclbList.Items.Add(rd.GetInt32(0).ToString("00000") & "  " & rd.GetString(1))
                 End While
             End Using
-            Dim result As DialogResult = MyBase.ShowDialog()
+            Dim result As DialogResult = ShowModal()
             mblnOutFlag = result = DialogResult.OK
             If mblnOutFlag Then
                 mintTenpo_Max = mintCd.Count

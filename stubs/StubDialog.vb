@@ -19,6 +19,16 @@ Namespace clsCommDB
             MaximizeBox = False
             ShowInTaskbar = False
         End Sub
+
+        ''' <summary>Shows the dialog and gives the focus back to the control that had it, as Windows
+        ''' does on closing a modal dialog and Mono under X without a window manager does not.</summary>
+        Protected Function ShowModal() As DialogResult
+            Dim owner As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot Me AndAlso f.Visible)
+            Dim focused As Control = If(owner Is Nothing, Nothing, owner.ActiveControl)
+            Dim result As DialogResult = MyBase.ShowDialog()
+            If focused IsNot Nothing Then focused.Focus()
+            Return result
+        End Function
     End Class
 
 End Namespace
