@@ -94,6 +94,7 @@ Public NotInheritable Class App
     ''' <summary>A key message (down &amp;H100, up &amp;H101, char &amp;H102) to the focused control,
     ''' on the message loop's path: pre-processing (dialog keys), then the control's WndProc.</summary>
     Public Sub Send(ByVal msg As Integer, ByVal wParam As Integer)
+        If Form.IsDisposed Then Return
         Ui(Sub()
                Dim c As Control = Form
                While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
