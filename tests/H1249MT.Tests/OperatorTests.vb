@@ -29,5 +29,9 @@ Public Class OperatorTests
         End Using
         Assert.Contains("<Xml担当者>00002</Xml担当者>", App.IniNow())
         Assert.Contains("<Xml担当Level>3</Xml担当Level>", App.IniNow())
+        Using app As New App(Function(ini) App.IniNow())
+            Assert.Equal("鈴木 花子", app.Header(9))
+            Assert.Empty(app.Dialogs)
+        End Using
     End Sub
 End Class
