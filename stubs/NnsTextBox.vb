@@ -57,11 +57,6 @@ Namespace NnsTextBox
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             If e.Handled Then Return
-            If e.KeyChar = ChrW(Keys.Enter) Then
-                e.Handled = True
-                If NnsNextFocus Then FindForm().SelectNextControl(Me, True, True, True, True)
-                Return
-            End If
             If Char.IsControl(e.KeyChar) Then Return
             Dim strNew As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, e.KeyChar)
             If (NnsMode = USE_MODE.数値 AndAlso Not Char.IsDigit(e.KeyChar)) OrElse
@@ -72,6 +67,14 @@ Namespace NnsTextBox
             ' The reading comes from the Japanese IME, which is not here: as its stand-in each
             ' typed character is raised as its own reading.
             RaiseEvent NnsFurigana(e.KeyChar)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.KeyCode = Keys.Enter AndAlso NnsNextFocus Then
+                e.SuppressKeyPress = True
+                FindForm().SelectNextControl(Me, True, True, True, True)
+            End If
         End Sub
 
         Protected Overrides Sub OnEnter(ByVal e As EventArgs)

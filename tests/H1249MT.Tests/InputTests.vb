@@ -16,7 +16,7 @@ Public Class InputTests
     End Sub
 
     <Fact>
-    Public Sub TypedText_IsCappedAtTheBoxBytes_ReadingGoesToZipCutTo20Bytes()
+    Public Sub TypedText_IsCappedAtTheBoxBytes_ReadingGoesToZipCutTo20Bytes_EnterMovesOn()
         Using app As New App()
             RecordTests.EnterCode(app, Keys.F6, "601")
             RecordTests.SetText(app, "txtHZIP", "123456789012345678")
@@ -25,6 +25,8 @@ Public Class InputTests
             Assert.Equal("123456789012345678ｱｲ", app.Text("txtHZIP"))
             app.Type("広島県広島市広島町廣島")
             Assert.Equal("ｱｲｳ広島県広島市広島", app.Text("txtZEIMU"))
+            app.Press(Keys.Enter)
+            Assert.Equal("txtHZIP", app.Form.ActiveControl.Name)
         End Using
     End Sub
 
