@@ -591,7 +591,7 @@ Public Class mFrmH1249MT
             .mintInMaster = intHome
             .mintInKaisya = gintIni会社
             ' Set before ShowDialog so a txtCODE LostFocus raised while the dialog holds focus
-            ' skips its lookup.
+            ' skips its lookup, and cleared once the dialog has closed.
             mblnChk_Cancel = True
 
             .mblnInCond1_Flag = True
@@ -607,6 +607,7 @@ Public Class mFrmH1249MT
                 End If
             End If
             .ShowDialog()
+            mblnChk_Cancel = False
             ' Only tag 0, the operator lookup, uses the result: the code goes to header slot 8 and
             ' then to subTANTO_Get.
             If .mblnOutFlag Then
@@ -630,8 +631,8 @@ Public Class mFrmH1249MT
         'エラーON
         mblnERR_On = True
         ' The lookup runs only when mblnChk_Cancel is False, and the flag is cleared on every
-        ' exit, so the next call always checks. subHome_Key_Down sets the flag before calling
-        ' this, so a code picked from its list is only displayed here.
+        ' exit, so the next call always checks. subHome_Key_Down clears the flag once its list
+        ' has closed, so a code picked from the list is checked too.
         If mblnChk_Cancel = False Then
 
             lngTanto = CLng(CntHP.mcntHP_NAME(8))

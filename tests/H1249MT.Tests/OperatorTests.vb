@@ -34,4 +34,19 @@ Public Class OperatorTests
             Assert.Empty(app.Dialogs)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub HomeOnStoreButton_PickedOperatorIsCheckedAndKeptAtExit()
+        Using app As New App()
+            RecordTests.EnterCode(app, Keys.F6, "602")
+            app.Focus("btnTenpo")
+            app.Answer = App.Choose(2)
+            app.Press(Keys.Home)
+            Assert.Equal("2", app.Header(8))
+            Assert.Equal("鈴木 花子", app.Header(9))
+            app.Press(Keys.F3, Keys.F1)
+        End Using
+        Assert.Contains("<Xml担当者>00002</Xml担当者>", App.IniNow())
+        Assert.Contains("<Xml担当Level>3</Xml担当Level>", App.IniNow())
+    End Sub
 End Class
