@@ -58,13 +58,18 @@ Public NotInheritable Class App
         If dialog Is Nothing Then Return False
         Thread.Sleep(100)
         dialog.Invoke(Sub()
-                          Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                          Dialogs.Add(dialog.Text & If(text Is Nothing, "", ":" & CStr(text.GetValue(dialog))))
+                          Dialogs.Add(Describe(dialog))
                           Dim result As DialogResult = Answer(dialog)
                           If dialog.Visible Then dialog.DialogResult = result
                       End Sub)
         Thread.Sleep(100)
         Return True
+    End Function
+
+    ''' <summary>A dialog's title and, for a message box, its text.</summary>
+    Public Shared Function Describe(ByVal dialog As Form) As String
+        Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return dialog.Text & If(text Is Nothing, "", ":" & CStr(text.GetValue(dialog)))
     End Function
 
     ''' <summary>Runs the action on the form's thread, answering the dialogs it opens.</summary>
