@@ -522,6 +522,7 @@ Public Class mFrmH1249MT
                 '*** 設定
                 Dim frmFrmH1249MT_設定 As New FrmH1249MT_設定
                 frmFrmH1249MT_設定.ShowDialog()
+                frmFrmH1249MT_設定.Dispose()
                 frmFrmH1249MT_設定 = Nothing
                 CntFP.cntsubFP_Disp(1)
 
@@ -1109,6 +1110,7 @@ Public Class mFrmH1249MT
             End If
             Me.SelectNextControl(txtTTENPO, True, True, True, True)
         End With
+        frmTenpo.Dispose()
         frmTenpo = Nothing
 
 
