@@ -17,7 +17,7 @@ Public Class mFrmH1249MT
     '固定
     Private Const フリー As Integer = 0
     ''' <summary>
-    ''' Mode values. 1 to 3 are also the values sub実行処理 tests.
+    ''' Mode values. sub実行処理 runs 新規, 変更 and 削除.
     ''' </summary>
     Private Const 新規 As Integer = 1
     Private Const 変更 As Integer = 2
@@ -379,15 +379,14 @@ Public Class mFrmH1249MT
         txtTTENPO.Text = ""
         txtGKUBN.Text = "0"
 
-        ' Indexes 1, 3 and 5 to 9 are F終了, F中止 and Fフリー to F出力. subFkey_Function pushes Fkey to
-        ' the panel.
-        Fkey(1) = True
-        Fkey(3) = True
-        Fkey(5) = True
-        Fkey(6) = True
-        Fkey(7) = True
-        Fkey(8) = True
-        Fkey(9) = False
+        ' subFkey_Function pushes Fkey to the panel.
+        Fkey(F終了) = True
+        Fkey(F中止) = True
+        Fkey(Fフリー) = True
+        Fkey(F新規) = True
+        Fkey(F変更) = True
+        Fkey(F削除) = True
+        Fkey(F出力) = False
         Fkey(F検索) = False
         Fkey(F実行) = False
         Fkey(F担当) = True
@@ -741,11 +740,11 @@ Public Class mFrmH1249MT
         ' With 実行チェック off, the action runs without asking.
         If gblnIni実行chk = False Then
         Else
-            If mint処理区分 = 1 Then
+            If mint処理区分 = 新規 Then
                 msg = "　新規登録処理　を実行してもいいですか？　"
-            ElseIf mint処理区分 = 2 Then
+            ElseIf mint処理区分 = 変更 Then
                 msg = "　変更登録処理　を実行してもいいですか？　"
-            ElseIf mint処理区分 = 3 Then
+            ElseIf mint処理区分 = 削除 Then
                 msg = "　削除処理　を実行してもいいですか？　"
 
             End If
@@ -765,7 +764,7 @@ Public Class mFrmH1249MT
             ' needs it present, then runs 変更 for mode 2 and 削除 for anything else, so the mode must
             ' already be 1, 2 or 3 when F12 is pressed.
             blnNowTenpo = .FncSYUZEI_Check()
-            If mint処理区分 = 1 Then
+            If mint処理区分 = 新規 Then
                 If blnNowTenpo Then
                     MsgBox("すでに登録されています。" & vbCrLf & vbCrLf & "メンテナンス中に他で登録されたと思われます。", , "警告")
                     blnActionOK = False
@@ -774,7 +773,7 @@ Public Class mFrmH1249MT
                 End If
             Else
                 If blnNowTenpo Then
-                    If mint処理区分 = 2 Then
+                    If mint処理区分 = 変更 Then
                         blnActionOK = fnc変更処理()
                     Else
                         blnActionOK = fnc削除処理()
@@ -787,11 +786,11 @@ Public Class mFrmH1249MT
         End With
 
         If blnActionOK Then
-            If mint処理区分 = 1 Then
+            If mint処理区分 = 新規 Then
                 CntFP.mcntFPstrMsg = "酒税報告書店舗 : " & CStr(mintTenpo) & " を新規登録しました。"
-            ElseIf mint処理区分 = 2 Then
+            ElseIf mint処理区分 = 変更 Then
                 CntFP.mcntFPstrMsg = "酒税報告書店舗 : " & CStr(mintTenpo) & " を変更登録しました。"
-            ElseIf mint処理区分 = 3 Then
+            ElseIf mint処理区分 = 削除 Then
                 CntFP.mcntFPstrMsg = "酒税報告書店舗 : " & CStr(mintTenpo) & " を削除しました。"
             End If
 
@@ -938,17 +937,17 @@ Public Class mFrmH1249MT
 
         ' An existing record can be opened in free, change or delete mode, and free mode switches
         ' to change. In new mode the code is rejected and cleared.
-        If mint処理区分 = 0 Or mint処理区分 = 2 Or mint処理区分 = 3 Then
+        If mint処理区分 = フリー Or mint処理区分 = 変更 Or mint処理区分 = 削除 Then
 
             subSYUZEI_Disp()
 
-            If mint処理区分 = 0 Then
-                mint処理区分 = 2
+            If mint処理区分 = フリー Then
+                mint処理区分 = 変更
             End If
             sub処理区分画面設定()
-            Fkey(1) = False
-            Fkey(3) = True
-            Fkey(5) = False
+            Fkey(F終了) = False
+            Fkey(F中止) = True
+            Fkey(Fフリー) = False
             Fkey(F新規) = False
             Fkey(F変更) = True
             Fkey(F削除) = True
@@ -996,9 +995,9 @@ Public Class mFrmH1249MT
                 btnTenpo.Visible = False
                 txtTTENPO.Text = ""
             End If
-            Fkey(1) = False
-            Fkey(3) = True
-            Fkey(5) = False
+            Fkey(F終了) = False
+            Fkey(F中止) = True
+            Fkey(Fフリー) = False
             Fkey(F新規) = False
             Fkey(F変更) = False
             Fkey(F削除) = False
