@@ -396,7 +396,7 @@ Public Class mFrmH1249MT
         ' A メンテMode of 0, 1 or 2 sets the starting mode (free, new or change). A value of 3 or
         ' more keeps the current mode.
         If gintIniメンテMode < 3 Then
-            mint処理区分 = CInt(gintIniメンテMode)
+            mint処理区分 = gintIniメンテMode
             sub処理区分画面設定()
         End If
         lblCODENm.Text = ""
@@ -526,7 +526,6 @@ Public Class mFrmH1249MT
                 CntFP.cntsubFP_Disp(1)
 
         End Select
-        e = Nothing
     End Sub
     Private Sub subResetErr()
         If mblnERR_On = True Then
@@ -695,7 +694,6 @@ Public Class mFrmH1249MT
     ''' clears txtHZIP.
     ''' </summary>
     Private Sub Txt漢字_NnsFurigana(ByVal strFurigana As String) Handles txtZEIMU.NnsFurigana
-        Dim int漢字の長さ As Integer = 20
 
         If strFurigana <> "" Then
 
@@ -711,8 +709,6 @@ Public Class mFrmH1249MT
 
     Private Sub txt仮名_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim int漢字の長さ As Integer = 20
-
         sub文字修正()
 
     End Sub
@@ -726,7 +722,7 @@ Public Class mFrmH1249MT
         txtHZIP.Text = Mid(StrConv(txtHZIP.Text, VbStrConv.Narrow), 1, int漢字の長さ)
 
         '取得した値をShift_JISコードに変換して、20バイトを超えるあいだループする
-        While System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(txtHZIP.Text) > int漢字の長さ
+        While Shift_JIS.GetByteCount(txtHZIP.Text) > int漢字の長さ
             '末尾から1文字を削除
             txtHZIP.Text = Mid(txtHZIP.Text, 1, Len(txtHZIP.Text) - 1)
         End While
