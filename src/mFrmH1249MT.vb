@@ -218,7 +218,7 @@ Public Class mFrmH1249MT
         mudt項目Data(0).mintHome = 14
     End Sub
 
-    Private Sub FrmH1249MT_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub mFrmH1249MT_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         Me.Text = " "
 
@@ -405,7 +405,7 @@ Public Class mFrmH1249MT
         ' With mintTenpo at 0, no key is set until txtCODE is left again.
         mintTenpo = 0
     End Sub
-    Private Sub FrmH1249MT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub mFrmH1249MT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim intTag As Integer
         ' Holding Shift shows the panel's second page, and KeyUp restores page 1.
         If e.KeyCode = Keys.ShiftKey Then
@@ -443,7 +443,7 @@ Public Class mFrmH1249MT
             Me.SelectNextControl(txtCODE, False, True, True, True)
         End If
     End Sub
-    Private Sub FrmH1249MT_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub mFrmH1249MT_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = Keys.ShiftKey Then
             CntFP.cntsubFP_Disp(1)
         End If
@@ -693,7 +693,7 @@ Public Class mFrmH1249MT
     ''' The reading raised by txtZEIMU is appended to txtHZIP and cut to 20 bytes. An empty reading
     ''' clears txtHZIP.
     ''' </summary>
-    Private Sub Txt漢字_NnsFurigana(ByVal strFurigana As String) Handles txtZEIMU.NnsFurigana
+    Private Sub txtZEIMU_NnsFurigana(ByVal strFurigana As String) Handles txtZEIMU.NnsFurigana
 
         If strFurigana <> "" Then
 
@@ -707,7 +707,7 @@ Public Class mFrmH1249MT
 
     End Sub
 
-    Private Sub txt仮名_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHZIP_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
 
         sub文字修正()
 
@@ -831,7 +831,7 @@ Public Class mFrmH1249MT
     End Function
 
     Private Function fnc変更処理() As Boolean
-        Dim dblnf As Integer
+        Dim i As Integer
 
         fnc変更処理 = True
 
@@ -842,8 +842,8 @@ Public Class mFrmH1249MT
             .mintTNMTNO = gintIni端末
             .mstrPGMID = gstrPGMID
             ' Flags 3 to 12 of mbln有効 are set before the update. fnc新規処理 sets none.
-            For dblnf = 3 To 12
-                .mbln有効(dblnf) = True
+            For i = 3 To 12
+                .mbln有効(i) = True
             Next
 
             With .mudtSYUZEI(0)
@@ -973,7 +973,7 @@ Public Class mFrmH1249MT
 
     End Sub
 
-    Private Sub subSYUZEI_Noget(ByVal inttenpo As Integer)
+    Private Sub subSYUZEI_Noget(ByVal intTenpo As Integer)
         '新規処理
 
         If mint処理区分 = フリー Or mint処理区分 = 新規 Then
@@ -981,7 +981,7 @@ Public Class mFrmH1249MT
             ' A missing record is accepted only in free or new mode, and free mode becomes new.
             lblCODENm.Text = ""
             mint処理区分 = 新規
-            mintTenpo = inttenpo
+            mintTenpo = intTenpo
 
             sub処理区分画面設定()
             ' Code 99999 is the all-store total. The store picker is hidden and the covered-store
@@ -1010,7 +1010,7 @@ Public Class mFrmH1249MT
             CntFP.cntsubFP_Disp(5)
 
         Else
-            lblCODENm.Text = inttenpo & " は未登録です。"
+            lblCODENm.Text = intTenpo & " は未登録です。"
 
             MsgBox("酒税報告店舗は未登録です。", , "注意")
 
