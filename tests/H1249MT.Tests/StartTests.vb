@@ -24,8 +24,9 @@ Public Class StartTests
         run.Start()
         Assert.True(run.WaitForExit(30000))
         Assert.Equal("H1249MT:データベースに接続できませんでした。強制終了いたします。", run.StandardOutput.ReadToEnd().Trim())
-        ' Without ending there, Shown looks up the operator with no connection and fails.
-        Assert.DoesNotContain("mFrmH1249MT", run.StandardError.ReadToEnd())
+        ' Without ending there, Shown looks up the operator with no connection and fails. (Mono's
+        ' own teardown may print a finalizer error through the form's Dispose.)
+        Assert.DoesNotContain("mFrmH1249MT.subTANTO_Get", run.StandardError.ReadToEnd())
         Assert.Contains("<Xml担当者>00001<", IO.File.ReadAllText(IO.Path.Combine(dir, "INI", "初期設定.xml")))
     End Sub
 
