@@ -1062,7 +1062,6 @@ Public Class mFrmH1249MT
         Dim frmTenpo As Frm店舗選択.mFrm店舗選択
         Dim i As Integer
         Dim intMAX As Integer
-        Dim intF As Integer
         Dim strTENPO As String
         Dim strTEN() As String
 
